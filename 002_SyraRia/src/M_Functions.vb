@@ -1,0 +1,24 @@
+Imports Microsoft.Win32
+
+Module M_Functions
+    'Mapparts
+    Private strMindManagerVersion As String = "22"
+    ''' <summary>
+    ''' The registry path is fixed to version 22 of the tool. The path comes from the
+    ''' LocalLibraryDirectory value under that user's Settings key.
+    ''' </summary>
+    Function F_MindManagerLibraryPath() As String
+
+        Dim strMindManagerLibraryPath As String = String.Empty
+        Dim strRegSettings As String = "Software\Mindjet\MindManager\" & strMindManagerVersion & "\Settings"
+        strMindManagerLibraryPath = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(strRegSettings, RegistryKeyPermissionCheck.ReadSubTree).GetValue("LocalLibraryDirectory")
+        Return strMindManagerLibraryPath
+    End Function
+    Function F_MindManagerMapPartPath() As String
+        Dim strMindManagerMapParts As String = String.Empty
+        ' The trailing backslash lets callers append a map-part file name directly.
+        strMindManagerMapParts = F_MindManagerLibraryPath() & "\Map Parts\"
+        Return strMindManagerMapParts
+    End Function
+
+End Module
