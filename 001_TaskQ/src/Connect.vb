@@ -322,7 +322,7 @@ Partial Public Class Connect
         Diagnostics.Process.Start(strDirectoryAddin & "Task-Q User Guide.mmap")
     End Sub
     Public Sub cmdSettings_Click()
-        Dim F_Settings As New F_Settings
+        Dim F_Settings As New F_Settings1
         If F_Settings.ShowDialog() = DialogResult.OK Then
             F_Settings.Close()
             F_Settings.Dispose()

@@ -11,9 +11,9 @@ Public Class F_Settings
         ' A missing registry value comes back as Nothing, which converts to False. Setting Checked
         ' here fires the CheckedChanged handlers, so opening the form can rewrite these settings
         ' and the Run entry.
-        cbxStartTaskQWithMindManager.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing)
-        cbxStartTaskQWithWindows.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing)
-        cbxCheckTasksWhenMindManagerStarts.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
+        cbxStartTaskQWithMindManager.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing)
+        cbxStartTaskQWithWindows.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing)
+        cbxCheckTasksWhenMindManagerStarts.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
         fi_DefaultMap = New IO.FileInfo(f_GetDefaultTargetMap())
         txtDefaultMap.Text = fi_DefaultMap.Name
     End Sub
@@ -27,8 +27,8 @@ Public Class F_Settings
 
             cbxStartTaskQWithWindows.Checked = False
 
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
             ' With throwOnMissingValue False, an absent Run entry is not an error.
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
 
@@ -36,8 +36,8 @@ Public Class F_Settings
 
             cbxStartTaskQWithWindows.Checked = True
 
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
             ' A Run entry under HKCU launches this executable at user logon.
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
 
@@ -50,16 +50,16 @@ Public Class F_Settings
 
             cbxStartTaskQWithMindManager.Checked = False
 
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
 
         ElseIf cbxStartTaskQWithWindows.Checked = False Then
 
             cbxStartTaskQWithMindManager.Checked = True
 
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
         End If
     End Sub
@@ -67,9 +67,9 @@ Public Class F_Settings
     Private Sub cbxCheckTasksWhenMindManagerStarts_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxCheckTasksWhenMindManagerStarts.CheckedChanged
 
         If cbxCheckTasksWhenMindManagerStarts.Checked = True Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
         ElseIf cbxCheckTasksWhenMindManagerStarts.Checked = False Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
         End If
     End Sub
 
@@ -99,7 +99,7 @@ Public Class F_Settings
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         Dim fdlg As New OpenFileDialog
-        Dim myRegKey As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim myRegKey As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
 
         If fdlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             fi_DefaultMap = New IO.FileInfo(fdlg.FileName)
@@ -123,7 +123,7 @@ Public Class F_Settings
     End Sub
 
     Function f_GetDefaultTargetMap() As String
-        Dim myRegKey As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim myRegKey As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim defaultMap As String = ""
 
         ' CStr(Nothing) is an empty string, so a missing value counts as unset. A user-chosen map

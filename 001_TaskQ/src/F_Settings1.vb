@@ -2,8 +2,8 @@ Imports Microsoft.Win32
 Imports System.Xml
 Imports System.IO
 Public Class F_Settings1
-    Dim TaskQApplicationPath32Bit As String = "C:\Program Files (x86)\Olympic Limited\TaskQ\TaskQ.exe"
-    Dim TaskQApplicationPath64Bit As String = "C:\Program Files\Olympic Limited\TaskQ\TaskQ.exe"
+    Dim TaskQApplicationPath32Bit As String = "C:\Program Files (x86)\Norritro Limited\TaskQ\TaskQ.exe"
+    Dim TaskQApplicationPath64Bit As String = "C:\Program Files\Norritro Limited\TaskQ\TaskQ.exe"
     Dim MindManagerIs32Bit As Boolean = True
 
     Private fi_DefaultMap As FileInfo
@@ -22,9 +22,9 @@ Public Class F_Settings1
         My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
 
         ' Get all the settings
-        cbxStartTaskQWithMindManager.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing))
-        cbxStartTaskQWithWindows.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing))
-        cbxCheckTasksWhenMindManagerStarts.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing))
+        cbxStartTaskQWithMindManager.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing))
+        cbxStartTaskQWithWindows.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing))
+        cbxCheckTasksWhenMindManagerStarts.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing))
         fi_DefaultMap = New FileInfo(f_GetDefaultTargetMap)
         txtDefaultMap.Text = fi_DefaultMap.Name
     End Sub
@@ -37,13 +37,13 @@ Public Class F_Settings1
             cbxStartTaskQWithWindows.Checked = False
             ' Unknown lets the kind follow the Integer value, so these are written as DWORD 1 or
             ' 0.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
         ElseIf cbxStartTaskQWithMindManager.Checked = False Then
             cbxStartTaskQWithWindows.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
             If MindManagerIs32Bit = True Then
                 My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
             ElseIf MindManagerIs32Bit = False Then
@@ -55,8 +55,8 @@ Public Class F_Settings1
     Private Sub cbxStartTaskQWithWindows_CheckedChanged(sender As Object, e As EventArgs) Handles cbxStartTaskQWithWindows.CheckedChanged
         If cbxStartTaskQWithWindows.Checked = True Then
             cbxStartTaskQWithMindManager.Checked = False
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
             If MindManagerIs32Bit = True Then
                 My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
             ElseIf MindManagerIs32Bit = False Then
@@ -65,17 +65,17 @@ Public Class F_Settings1
 
         ElseIf cbxStartTaskQWithWindows.Checked = False Then
             cbxStartTaskQWithMindManager.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
         End If
     End Sub
 
     Private Sub cbxCheckTasksWhenMindManagerStarts_CheckedChanged(sender As Object, e As EventArgs) Handles cbxCheckTasksWhenMindManagerStarts.CheckedChanged
         If cbxCheckTasksWhenMindManagerStarts.Checked = True Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
         ElseIf cbxCheckTasksWhenMindManagerStarts.Checked = False Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
         End If
     End Sub
 
@@ -101,7 +101,7 @@ Public Class F_Settings1
 
     Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
         Dim ofdSelectXMindFile As New OpenFileDialog
-        Dim strSettings As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim strSettings As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         If ofdSelectXMindFile.ShowDialog = Windows.Forms.DialogResult.OK Then
             fi_DefaultMap = New FileInfo(ofdSelectXMindFile.FileName)
             txtDefaultMap.Text = fi_DefaultMap.Name
@@ -118,7 +118,7 @@ Public Class F_Settings1
     Public Function f_GetDefaultTargetMap() As String
 
         'Retrieve the Registry Key to get the Default Task Inbox Map
-        Dim strRegistryPath As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim strRegistryPath As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim strDefaultTaskInboxMap As String = ""
         ' The user's choice wins over the installed default. CStr(Nothing) is "", so a missing
         ' value counts as empty. If both are empty, the message is shown and "" is returned.

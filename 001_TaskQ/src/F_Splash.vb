@@ -115,7 +115,7 @@ Public Class F_Splash
     '========================================================================
     Private Sub btnEnter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnter.Click
         'set license key
-        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\ExampleVendor\TaskQ\Settings", "LicenseKey", txtLicense.Text)
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "LicenseKey", txtLicense.Text)
         ' p_Resize below reads KeyText back into the text box and disables Enter again, so the key
         ' must be stored first.
         OOptions.License.KeyText = txtLicense.Text

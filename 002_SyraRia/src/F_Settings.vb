@@ -12,22 +12,22 @@ Public Class F_Settings
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Me.cbxStartTaskQWithMindManager.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing)
+        Me.cbxStartTaskQWithMindManager.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing)
         ' Setting Checked raises the CheckedChanged handlers, so a stored True is written back and
         ' the Run entry is refreshed while the form is being built.
-        Me.cbxStartTaskQWithWindows.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing)
-        Me.cbxCheckTasksWhenMindManagerStarts.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
-        Me.cbxMinimize.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQMinimized", Nothing)
+        Me.cbxStartTaskQWithWindows.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing)
+        Me.cbxCheckTasksWhenMindManagerStarts.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
+        Me.cbxMinimize.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQMinimized", Nothing)
         ' The full path is kept for the hover tooltip, while the box shows only the file name.
         fi_DefaultMap = New FileInfo(M_Main.f_GetDefaultTargetMap)
         Me.txtDefaultMap.Text = fi_DefaultMap.Name
-        Me.cbShow.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyOpen", Nothing)
+        Me.cbShow.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)
         ' Each cached letter is read after its Text is set. It is the fallback when a later pick
         ' duplicates another hotkey.
         cbShowValue = Me.cbShow.Text
-        Me.cbHide.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyHide", Nothing)
+        Me.cbHide.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", Nothing)
         cbHideValue = Me.cbHide.Text
-        Me.cbExit.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyClose", Nothing)
+        Me.cbExit.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", Nothing)
         cbExitValue = Me.cbExit.Text
 
     End Sub
@@ -35,8 +35,8 @@ Public Class F_Settings
         If cbxStartTaskQWithMindManager.Checked Then
             cbxStartTaskQWithWindows.Checked = False
             ' With Unknown, the kind follows the .NET type, so an Integer is stored as a DWORD.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
             ' The two startup boxes always end opposite each other. Clearing the Windows box fires
             ' its handler, which re-checks this box; that raises no second event because it is
             ' already checked. Passing False to DeleteValue means a missing Run entry raises no
@@ -44,8 +44,8 @@ Public Class F_Settings
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
         ElseIf Not cbxStartTaskQWithMindManager.Checked Then
             cbxStartTaskQWithWindows.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
             ' The Run entry holds the executable path under the product name, so Windows starts
             ' the app at logon.
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
@@ -56,14 +56,14 @@ Public Class F_Settings
     Private Sub cbxStartTaskQWithWindows_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxStartTaskQWithWindows.CheckedChanged
         If cbxStartTaskQWithWindows.Checked Then
             cbxStartTaskQWithMindManager.Checked = False
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
         ElseIf Not cbxStartTaskQWithWindows.Checked Then
             ' Re-checking here keeps exactly one startup mode selected after any user change.
             cbxStartTaskQWithMindManager.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
         End If
 
@@ -72,9 +72,9 @@ Public Class F_Settings
     Private Sub cbxCheckTasksWhenMindManagerStarts_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxCheckTasksWhenMindManagerStarts.CheckedChanged
         If cbxCheckTasksWhenMindManagerStarts.Checked Then
             ' This checkbox is stored under PurgeTaskQOnMindManagerStart as 1 or 0.
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 1)
         ElseIf Not cbxCheckTasksWhenMindManagerStarts.Checked Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
         End If
     End Sub
 
@@ -100,7 +100,7 @@ Public Class F_Settings
 
     Private Sub btnBrowse_Click(sender As System.Object, e As System.EventArgs) Handles btnBrowse.Click
         Dim fileDlg As New OpenFileDialog
-        Dim myKey As String = "HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings"
+        Dim myKey As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
 
         If fileDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             fi_DefaultMap = New FileInfo(fileDlg.FileName)
@@ -120,21 +120,21 @@ Public Class F_Settings
         If cbShow.Text = cbHide.Text Or cbShow.Text = cbExit.Text Then
             cbShow.Text = cbShowValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyOpen", cbShow.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", cbShow.Text, Microsoft.Win32.RegistryValueKind.Unknown)
     End Sub
 
     Private Sub cbHide_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbHide.SelectedValueChanged
         If cbHide.Text = cbShow.Text Or cbHide.Text = cbExit.Text Then
             cbHide.Text = cbHideValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyHide", cbHide.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", cbHide.Text, Microsoft.Win32.RegistryValueKind.Unknown)
     End Sub
 
     Private Sub cbExit_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbExit.SelectedValueChanged
         If cbExit.Text = cbShow.Text Or cbExit.Text = cbHide.Text Then
             cbExit.Text = cbExitValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "strHotKeyClose", cbExit.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", cbExit.Text, Microsoft.Win32.RegistryValueKind.Unknown)
     End Sub
 
     Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
@@ -146,9 +146,9 @@ Public Class F_Settings
 
     Private Sub cbxMinimize_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbxMinimize.CheckedChanged
         If cbxMinimize.Checked Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQMinimized", 1)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQMinimized", 1)
         ElseIf Not cbxMinimize.Checked Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Brightline\TaskQ\Settings", "StartTaskQMinimized", 0)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQMinimized", 0)
         End If
     End Sub
 

@@ -104,7 +104,7 @@ Module M_Main
     ''' </summary>
     Function f_StaticDefaultTargetMap() As String
         'Do we have a reg value?
-        Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim strDefault As String = ""
         If Not My.Computer.Registry.GetValue(str_RegPath.ToString, "DefaultTaskInboxMap", Nothing) Is Nothing Then
             strDefault = Microsoft.Win32.Registry.GetValue(str_RegPath, "DefaultTaskInboxMap", "")
@@ -119,7 +119,7 @@ Module M_Main
     ''' </summary>
     Function f_GetDefaultTargetMap() As String
         'Do we have a reg value?
-        Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Olympic\TaskQ\Settings"
+        Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim strDefault As String = ""
         If Not My.Computer.Registry.GetValue(str_RegPath.ToString, "UserDefinedDefaultTaskInboxMap", Nothing) = "" Then
             strDefault = Microsoft.Win32.Registry.GetValue(str_RegPath, "UserDefinedDefaultTaskInboxMap", "")
