@@ -5,7 +5,7 @@
 set -eu
 root=$(cd "$(dirname "$0")/.." && pwd)
 dest="/Norritro Limited/TaskQ"
-dotnet build "$root/002_SyraRia/src/SyraRia.vbproj" -c Release -nologo -v q
+env -u http_proxy -u https_proxy dotnet build "$root/002_SyraRia/src/SyraRia.vbproj" -c Release -nologo -v q
 mkdir -p "$dest"
 cp -r "$root/002_SyraRia/src/bin/Release/net48/." "$dest/"
 cp "$root"/install/data/*.mmmp "$root"/install/data/*.mmap "$root"/install/data/*.ico "$dest/"
@@ -16,6 +16,7 @@ var settings = @"HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings";
 var home = System.Environment.GetEnvironmentVariable("HOME");
 if (Microsoft.Win32.Registry.GetValue(settings, "DefaultTaskInboxMap", null) == null) Microsoft.Win32.Registry.SetValue(settings, "DefaultTaskInboxMap", home + "/Norritro/TaskQ/Task-Q_Inbox.mmap");
 if (Microsoft.Win32.Registry.GetValue(settings, "DefaultTrackedTaskMap", null) == null) Microsoft.Win32.Registry.SetValue(settings, "DefaultTrackedTaskMap", home + "/Norritro/TaskQ/Task-Q_Tracking_Map.mmap");
+Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@"SOFTWARE\Microsoft\Windows\CurrentVersion\Run");
 var library = @"HKEY_CURRENT_USER\Software\Mindjet\MindManager\22\Settings";
 if (Microsoft.Win32.Registry.GetValue(library, "LocalLibraryDirectory", null) == null) Microsoft.Win32.Registry.SetValue(library, "LocalLibraryDirectory", home + "/Mindjet/Library");
 '

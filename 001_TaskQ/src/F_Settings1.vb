@@ -35,15 +35,14 @@ Public Class F_Settings1
         ' CheckedChanged fires only on a real change.
         If cbxStartTaskQWithMindManager.Checked = True Then
             cbxStartTaskQWithWindows.Checked = False
-            ' Unknown lets the kind follow the Integer value, so these are written as DWORD 1 or
-            ' 0.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
+            ' These are written as DWORD 1 or 0.
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.DWord)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
         ElseIf cbxStartTaskQWithMindManager.Checked = False Then
             cbxStartTaskQWithWindows.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.DWord)
             If MindManagerIs32Bit = True Then
                 My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
             ElseIf MindManagerIs32Bit = False Then
@@ -55,8 +54,8 @@ Public Class F_Settings1
     Private Sub cbxStartTaskQWithWindows_CheckedChanged(sender As Object, e As EventArgs) Handles cbxStartTaskQWithWindows.CheckedChanged
         If cbxStartTaskQWithWindows.Checked = True Then
             cbxStartTaskQWithMindManager.Checked = False
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.DWord)
             If MindManagerIs32Bit = True Then
                 My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
             ElseIf MindManagerIs32Bit = False Then
@@ -65,8 +64,8 @@ Public Class F_Settings1
 
         ElseIf cbxStartTaskQWithWindows.Checked = False Then
             cbxStartTaskQWithMindManager.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.DWord)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
         End If
     End Sub

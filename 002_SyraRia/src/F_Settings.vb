@@ -34,9 +34,9 @@ Public Class F_Settings
     Private Sub cbxStartTaskQWithMindManager_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxStartTaskQWithMindManager.CheckedChanged
         If cbxStartTaskQWithMindManager.Checked Then
             cbxStartTaskQWithWindows.Checked = False
-            ' With Unknown, the kind follows the .NET type, so an Integer is stored as a DWORD.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            ' The Integer values are stored as DWORDs.
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.DWord)
             ' The two startup boxes always end opposite each other. Clearing the Windows box fires
             ' its handler, which re-checks this box; that raises no second event because it is
             ' already checked. Passing False to DeleteValue means a missing Run entry raises no
@@ -44,8 +44,8 @@ Public Class F_Settings
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
         ElseIf Not cbxStartTaskQWithMindManager.Checked Then
             cbxStartTaskQWithWindows.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.DWord)
             ' The Run entry holds the executable path under the product name, so Windows starts
             ' the app at logon.
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
@@ -56,14 +56,14 @@ Public Class F_Settings
     Private Sub cbxStartTaskQWithWindows_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxStartTaskQWithWindows.CheckedChanged
         If cbxStartTaskQWithWindows.Checked Then
             cbxStartTaskQWithMindManager.Checked = False
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.DWord)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
         ElseIf Not cbxStartTaskQWithWindows.Checked Then
             ' Re-checking here keeps exactly one startup mode selected after any user change.
             cbxStartTaskQWithMindManager.Checked = True
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.Unknown)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.Unknown)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.DWord)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.DWord)
             My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
         End If
 
@@ -120,21 +120,21 @@ Public Class F_Settings
         If cbShow.Text = cbHide.Text Or cbShow.Text = cbExit.Text Then
             cbShow.Text = cbShowValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", cbShow.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", cbShow.Text, Microsoft.Win32.RegistryValueKind.String)
     End Sub
 
     Private Sub cbHide_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbHide.SelectedValueChanged
         If cbHide.Text = cbShow.Text Or cbHide.Text = cbExit.Text Then
             cbHide.Text = cbHideValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", cbHide.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", cbHide.Text, Microsoft.Win32.RegistryValueKind.String)
     End Sub
 
     Private Sub cbExit_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbExit.SelectedValueChanged
         If cbExit.Text = cbShow.Text Or cbExit.Text = cbHide.Text Then
             cbExit.Text = cbExitValue
         End If
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", cbExit.Text, Microsoft.Win32.RegistryValueKind.Unknown)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", cbExit.Text, Microsoft.Win32.RegistryValueKind.String)
     End Sub
 
     Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
