@@ -49,7 +49,7 @@ Public Module Support
         If watcher IsNot Nothing Then Return
         watcher = New Timer With {.Interval = 100}
         AddHandler watcher.Tick, Sub()
-                                     Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+                                     Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) AndAlso Not TypeOf f Is Task_Q.F_TaskImportProgress)
                                      If dialog Is Nothing Then Return
                                      answered.Add(dialog)
                                      ' The reply runs from the message loop, not inside this Tick, so that the
