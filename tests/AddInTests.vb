@@ -36,6 +36,7 @@ Public Class AddInTests
         Dim app As New Mindjet.MindManager.Interop.Application
         Dim custom As Array = New Object() {}
         CType(New Connect, Extensibility.IDTExtensibility2).OnConnection(app, Extensibility.ext_ConnectMode.ext_cm_Startup, Nothing, custom)
+        Assert.NotEmpty(System.Windows.Forms.Application.OpenForms.OfType(Of F_Splash))
         For Each splash As F_Splash In System.Windows.Forms.Application.OpenForms.OfType(Of F_Splash).ToList()
             splash.Close()
         Next

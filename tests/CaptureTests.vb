@@ -220,12 +220,14 @@ Public Class CaptureTests
                       settingsForm.cbShow.SelectedItem = "Q"
                       settingsForm.cbHide.SelectedItem = "Q"
                       Answering(Sub() Click(settingsForm.llClearTaskQ), Reply(DialogResult.OK, "cleared"))
+                      Answering(Sub() settingsForm.btnBrowse.PerformClick(), ChooseFile(TrackingMap))
                       settingsForm.btnClose.PerformClick()
                   End Sub)
         Assert.Equal("Q", Registry.GetValue(Settings, "strHotKeyOpen", Nothing))
         Assert.Equal("H", Registry.GetValue(Settings, "strHotKeyHide", Nothing))
         Assert.Equal(1, Registry.GetValue(Settings, "StartTaskQMinimized", Nothing))
         Assert.Empty(QueuedTasks())
+        Assert.Equal(TrackingMap, M_Main.f_GetDefaultTargetMap())
         ' The open key is now held by F_App: the stand-in refuses Ctrl+Alt+Q to another window.
         Assert.Equal(0, F_App.RegisterHotKey(New IntPtr(1), 1, 3, Keys.Q))
         Assert.Equal(1, F_App.RegisterHotKey(New IntPtr(1), 1, 3, Keys.T))

@@ -14,12 +14,13 @@ Namespace Mindjet.MindManager.Interop
     Public Class HostForm
         Inherits Form
         Public ReadOnly App As New Application
-        Private ReadOnly addIn As Extensibility.IDTExtensibility2
+        Private addIn As Extensibility.IDTExtensibility2
         Private ReadOnly ribbonPanel As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 90}
         Private ReadOnly topicList As New ListBox With {.Dock = DockStyle.Fill, .SelectionMode = SelectionMode.MultiExtended}
         Private ReadOnly buttons As New Dictionary(Of Button, Command)
         Private ReadOnly refresh As New Timer With {.Interval = 500}
         Private shownDocument As Document
+        Private ReadOnly documentPaths As String()
 
         Public Sub New(args As String())
             Text = "MindManager (stand-in host)"
@@ -35,14 +36,20 @@ Namespace Mindjet.MindManager.Interop
             Controls.Add(menu)
             AddHandler topicList.SelectedIndexChanged, AddressOf SelectTopics
             AddHandler refresh.Tick, Sub() RefreshView()
-            For Each path As String In args
-                App.AllDocuments.Open(path)
-            Next
+            documentPaths = args
+        End Sub
+
+        ''' <summary>The add-in is loaded once the window is up, so that its splash shows over it.</summary>
+        Protected Overrides Sub OnShown(e As EventArgs)
+            MyBase.OnShown(e)
             Dim assembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Task_Q.dll"))
             addIn = CType(Activator.CreateInstance(assembly.GetType("Task_Q.Connect")), Extensibility.IDTExtensibility2)
             Dim custom As Array = New Object() {}
             addIn.OnConnection(App, Extensibility.ext_ConnectMode.ext_cm_Startup, Nothing, custom)
             addIn.OnStartupComplete(custom)
+            For Each path As String In documentPaths
+                App.AllDocuments.Open(path)
+            Next
             BuildRibbon()
             refresh.Start()
         End Sub
