@@ -245,6 +245,7 @@ Public Class CaptureTests
         Dim form As F_App = App()
         SendHotKey(200)
         Assert.True(form.IsDisposed)
+        Assert.False(form.NotifyIcon1.Visible)
     End Sub
 
     <Fact>
@@ -259,6 +260,7 @@ Public Class CaptureTests
         Dim form As F_App = App()
         form.tsExit.PerformClick()
         Assert.True(form.IsDisposed)
+        Assert.False(form.NotifyIcon1.Visible)
     End Sub
 
     <Fact>

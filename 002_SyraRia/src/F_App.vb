@@ -95,6 +95,7 @@ Public Class F_App
     Private Sub F_App_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         UnRegisterHotKeys()
+        NotifyIcon1.Visible = False
 
     End Sub
 

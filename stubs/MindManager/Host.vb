@@ -7,6 +7,8 @@ Namespace Mindjet.MindManager.Interop
         <STAThread>
         Public Sub Main(args As String())
             System.Windows.Forms.Application.EnableVisualStyles()
+            ' Like the host, the stand-in outlives an add-in command that fails.
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(sender, e) MessageBox.Show(e.Exception.Message)
             System.Windows.Forms.Application.Run(New HostForm(args))
         End Sub
     End Module
