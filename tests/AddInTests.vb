@@ -123,7 +123,13 @@ Public Class AddInTests
         SelectIn(inbox, "Next")
         Command("Set Target Topic").Execute()
         QueueThreeTasks()
-        Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.Yes, "3 Task-Q items pending import to 2"), Reply(DialogResult.OK, "distributed"))
+        ' The worker leaves the dialog's progress bars to the dialog's own thread.
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.Yes, "3 Task-Q items pending import to 2"), Reply(DialogResult.OK, "distributed"))
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+        End Try
         Dim report As XmlElement = MapTopics(InboxMap).Single(Function(t) t.GetAttribute("Text") = "Write the report")
         Assert.Equal("Next", CType(report.ParentNode, XmlElement).GetAttribute("Text"))
         Assert.Equal({"1", "50", "2026-12-20", "2", "Day(s)", "true", "Ann", "https://example.org/report"},
@@ -134,6 +140,45 @@ Public Class AddInTests
         Assert.Equal("0", projectTopics(1).GetAttribute("Complete"))
         Assert.Equal({"2026-12-18", "", ""}, {"StartDate", "Priority", "Complete"}.Select(Function(a) projectTopics(2).GetAttribute(a)))
         Assert.Empty(QueuedTasks())
+    End Sub
+
+    <Fact>
+    Public Sub A3_AMapThatFailsKeepsItsTasksQueued()
+        QueueThreeTasks()
+        File.WriteAllText(projects, "not a map")
+        Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.Yes, "pending import"), Reply(DialogResult.OK))
+        Assert.Contains(MapTopics(InboxMap), Function(t) t.GetAttribute("Text") = "Write the report")
+        Assert.Equal({"Book the room", "Call Bob"}, QueuedTasks().Select(Function(t) t.GetAttribute("Description")))
+    End Sub
+
+    <Fact>
+    Public Sub A3_ClosingTheProgressDialogStopsBeforeTheNextMap()
+        QueueThreeTasks()
+        ' Enough tasks for the inbox that the dialog is closed while they are imported.
+        Dim queue As New XmlDocument
+        queue.Load(QueueFile)
+        For i As Integer = 1 To 1000
+            queue.DocumentElement.PrependChild(queue.DocumentElement.LastChild.CloneNode(True))
+            CType(queue.DocumentElement.FirstChild, XmlElement).SetAttribute("TargetMapPath", InboxMap)
+        Next
+        queue.Save(QueueFile)
+        Dim progress As F_TaskImportProgress = Nothing
+        Dim closer As New Timer With {.Interval = 10}
+        AddHandler closer.Tick, Sub()
+                                    progress = System.Windows.Forms.Application.OpenForms.OfType(Of F_TaskImportProgress).FirstOrDefault(Function(f) f.Visible)
+                                    If progress Is Nothing Then Return
+                                    closer.Stop()
+                                    progress.Close()
+                                End Sub
+        closer.Start()
+        Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.Yes, "pending import"))
+        While progress.BackgroundWorker1.IsBusy
+            System.Windows.Forms.Application.DoEvents()
+        End While
+        ' The projects map is not reached, and each inbox task is either imported or still queued.
+        Assert.Single(MapTopics(projects))
+        Assert.Equal(1003, MapTopics(InboxMap).Count - 1 + QueuedTasks().Count)
+        Assert.Equal(2, QueuedTasks().Where(Function(t) t.GetAttribute("TargetMapPath") = projects).Count)
     End Sub
 
     <Fact>
@@ -169,6 +214,37 @@ Public Class AddInTests
         Assert.Equal({"Alpha", "Beta"}, tracked.Select(Function(t) t.GetAttribute("Text")))
         Assert.Equal(projects & "#" & moved(1).GetAttribute("Guid"), tracked(0).GetAttribute("Hyperlink"))
         Assert.Equal(Connect.str_TaskQIconTracked, tracked(0).SelectSingleNode("Icon").InnerText)
+    End Sub
+
+    <Fact>
+    Public Sub A4_TheBrowsedMapIsTheTargetAndATopicThatCannotMoveStays()
+        Dim elsewhere As String = Path.Combine(Path.GetDirectoryName(InboxMap), "Elsewhere", "Projects.mmap")
+        Directory.CreateDirectory(Path.GetDirectoryName(elsewhere))
+        File.Copy(projects, elsewhere, True)
+        Dim inbox As Document = host.AllDocuments.Open(InboxMap)
+        inbox.CentralTopic.SubTopics.AddSubTopic("Alpha")
+        inbox.CentralTopic.SubTopics.AddSubTopic("Beta")
+        SelectIn(inbox, "Alpha")
+        Answering(Sub() Command("Move Topic").Execute(),
+                  Reply(DialogResult.No, "track these tasks"),
+                  Sub(f)
+                      Dim dialog As F_MoveTopic = CType(f, F_MoveTopic)
+                      Answering(Sub() dialog.btnBrowse.PerformClick(), ChooseFile(elsewhere))
+                      dialog.btnMove.PerformClick()
+                  End Sub)
+        Assert.Equal({"Task-Q Inbox", "Alpha"}, MapTopics(elsewhere).Select(Function(t) t.GetAttribute("Text")))
+        Assert.Single(MapTopics(projects))
+        ' A target map that cannot be opened: the error is shown and Beta is not deleted.
+        File.WriteAllText(projects, "not a map")
+        SelectIn(inbox, "Beta")
+        Answering(Sub() Command("Move Topic").Execute(),
+                  Reply(DialogResult.No, "track these tasks"),
+                  Sub(f)
+                      Dim dialog As F_MoveTopic = CType(f, F_MoveTopic)
+                      dialog.cboTargetMaps.SelectedItem = "Projects.mmap"
+                      dialog.btnMove.PerformClick()
+                  End Sub, Reply(DialogResult.OK))
+        Assert.Equal({"Task-Q Inbox", "Beta"}, MapTopics(InboxMap).Select(Function(t) t.GetAttribute("Text")))
     End Sub
 
     <Fact>
@@ -231,6 +307,34 @@ Public Class AddInTests
                   End Sub, Reply(DialogResult.No, "pending import"))
         Assert.Equal(3, QueuedTasks().Count)
         Registry.SetValue(Settings, "PurgeTaskQOnMindManagerStart", 0)
+    End Sub
+
+    <Fact>
+    Public Sub A8_SettingsOpenWithNoDefaultMapStored()
+        Registry.CurrentUser.OpenSubKey("Software\Norritro\TaskQ\Settings", True).DeleteValue("DefaultTaskInboxMap")
+        Try
+            Answering(Sub() Command("Settings").Execute(), Reply(DialogResult.OK, "issue locating the Default Task-Q Inbox Map"),
+                      Sub(f)
+                          Assert.Equal("", CType(f, F_Settings1).txtDefaultMap.Text)
+                          f.DialogResult = DialogResult.OK
+                      End Sub)
+            ' The add-in's other settings form, which no command opens, builds all the same.
+            Answering(Sub() Call New F_Settings().Dispose(), Reply(DialogResult.OK, "issue locating the Default Task-Q Inbox Map"))
+        Finally
+            Registry.SetValue(Settings, "DefaultTaskInboxMap", InboxMap)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LibraryPathIsEmptyWithoutTheHostVersionsKey()
+        Dim library As Object = Registry.GetValue("HKEY_CURRENT_USER\Software\Mindjet\MindManager\22\Settings", "LocalLibraryDirectory", Nothing)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Mindjet\MindManager\22")
+        Try
+            Assert.Equal("", Connect.F_MindManagerLibraryPath() & "")
+            Assert.Equal("", SyraRia.M_Functions.F_MindManagerLibraryPath() & "")
+        Finally
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Mindjet\MindManager\22\Settings", "LocalLibraryDirectory", library)
+        End Try
     End Sub
 
     <Fact>

@@ -235,6 +235,24 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub C7_SettingsAndAdvancedOptionsOpenWithNoDefaultMapStored()
+        App.Show()
+        Capture.txtTaskDescription.Text = "No default"
+        Registry.CurrentUser.OpenSubKey("Software\Norritro\TaskQ\Settings", True).DeleteValue("DefaultTaskInboxMap")
+        Try
+            Answering(Sub() App.tsSettings.PerformClick(), Reply(DialogResult.OK, "issue locating"),
+                      Sub(f)
+                          Assert.Equal("", CType(f, F_Settings).txtDefaultMap.Text)
+                          f.DialogResult = DialogResult.OK
+                      End Sub)
+            Answering(Sub() Click(Capture.llAdvancedOptions), Reply(DialogResult.OK, "issue locating"),
+                      Sub(f) f.DialogResult = DialogResult.Cancel)
+        Finally
+            Registry.SetValue(Settings, "DefaultTaskInboxMap", InboxMap)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub C8_HotKeysOpenHideAndExit()
         Registry.SetValue(Settings, "StartTaskQMinimized", 1)
         App.Show()

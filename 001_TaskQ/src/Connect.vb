@@ -170,7 +170,7 @@ Partial Public Class Connect
         Dim KeyTaskQSettings As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         ' CreateSubKey opens the key if it exists, so it is safe to call on every start. Each
         ' value below is written only when missing, so user changes are kept.
-        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Norritro\TaskQ\Settings")
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Norritro\TaskQ\Settings").Close()
         If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "StartTaskQCaptureWithMindManager", Nothing) Is Nothing Then
             ' Integer values are stored as DWORDs, which the Boolean conversions elsewhere read as
             ' 0 for False and nonzero for True.
@@ -252,6 +252,8 @@ Partial Public Class Connect
                         Call M_MoveTopic.ActivateMove(topic, strSelectedTargetMapPath, bolIsTracked)
                     Catch ex As Exception
                         MsgBox(ex.ToString)
+                        ' A topic that could not be moved stays where it is.
+                        O_Selection.Remove(topic)
                     End Try
                 Next
                 'now remove the original topics since the move routine has seen these loop through and moved them
@@ -357,10 +359,12 @@ Partial Public Class Connect
         Dim strMindManagerLibraryPath As String = String.Empty
         Dim RegKey As RegistryKey
         ' With version "22", this reads "Software\Mindjet\MindManager\22\Settings" under the
-        ' current user.
+        ' current user. Without that key (another version installed) the path is empty, as it is
+        ' without the value.
         Dim MindManagerMasterRegistryKeyPath As String = "Software\Mindjet\MindManager\" & strMindManagerVersion & "\Settings"
         RegKey = Registry.CurrentUser.OpenSubKey(MindManagerMasterRegistryKeyPath, RegistryKeyPermissionCheck.ReadSubTree)
-        Dim strLibraryPath As String = RegKey.GetValue("LocalLibraryDirectory")
+        Dim strLibraryPath As String = RegKey?.GetValue("LocalLibraryDirectory")
+        RegKey?.Close()
         Return strLibraryPath
     End Function
     Public Sub CheckTargetMapXmlHasDefault()

@@ -24,6 +24,11 @@ Public Class F_MoveTopic
             Connect.strSelectedTargetMapPath = OpenFileDialog1.FileName
             Connect.strSelectedTargetMapName = OpenFileDialog1.SafeFileName
             Me.cboTargetMaps.Text = Connect.strSelectedTargetMapName
+            ' Setting Text also selects a listed map of that name, whose path SelectedIndexChanged
+            ' stores; the browsed path is the one to keep.
+            Connect.strSelectedTargetMapPath = OpenFileDialog1.FileName
+            btnMove.Enabled = File.Exists(Connect.strSelectedTargetMapPath)
+            OpenFileDialog1.Dispose()
         Else
             OpenFileDialog1.Dispose()
         End If

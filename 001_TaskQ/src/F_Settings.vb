@@ -14,8 +14,12 @@ Public Class F_Settings
         cbxStartTaskQWithMindManager.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing)
         cbxStartTaskQWithWindows.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing)
         cbxCheckTasksWhenMindManagerStarts.Checked = Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
-        fi_DefaultMap = New IO.FileInfo(f_GetDefaultTargetMap())
-        txtDefaultMap.Text = fi_DefaultMap.Name
+        ' With no default map stored the box stays empty, as f_GetDefaultTargetMap has said why.
+        Dim strDefaultMap As String = f_GetDefaultTargetMap()
+        If strDefaultMap <> "" Then
+            fi_DefaultMap = New IO.FileInfo(strDefaultMap)
+            txtDefaultMap.Text = fi_DefaultMap.Name
+        End If
     End Sub
 
     Private Sub cbxStartTaskQWithMindManager_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxStartTaskQWithMindManager.CheckedChanged
@@ -30,7 +34,9 @@ Public Class F_Settings
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
             ' With throwOnMissingValue False, an absent Run entry is not an error.
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue(Application.ProductName, False)
+            End Using
 
         ElseIf cbxStartTaskQWithMindManager.Checked = False Then
 
@@ -39,7 +45,9 @@ Public Class F_Settings
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
             ' A Run entry under HKCU launches this executable at user logon.
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.SetValue(Application.ProductName, Application.ExecutablePath)
+            End Using
 
         End If
     End Sub
@@ -52,7 +60,9 @@ Public Class F_Settings
 
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.SetValue(Application.ProductName, Application.ExecutablePath)
+            End Using
 
         ElseIf cbxStartTaskQWithWindows.Checked = False Then
 
@@ -60,7 +70,9 @@ Public Class F_Settings
 
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue(Application.ProductName, False)
+            End Using
         End If
     End Sub
 
@@ -76,14 +88,15 @@ Public Class F_Settings
 
     Private Sub llClearTaskQ_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llClearTaskQ.LinkClicked
         Dim xdoc As New XmlDocument
-        xdoc.Load(Connect.strFileXmlTaskQueueList)
-
-        Dim xRoot As XmlNode
-        ' If there is no MyTasks root, xRoot is Nothing, and the RemoveAll call below throws
-        ' inside the Try.
-        xRoot = xdoc.SelectSingleNode("MyTasks")
-
         Try
+            ' A missing or malformed queue file is reported by the Catch too.
+            xdoc.Load(Connect.strFileXmlTaskQueueList)
+
+            Dim xRoot As XmlNode
+            ' If there is no MyTasks root, xRoot is Nothing, and the RemoveAll call below throws
+            ' inside the Try.
+            xRoot = xdoc.SelectSingleNode("MyTasks")
+
             ' RemoveAll drops the root's children and attributes but keeps the root element, so
             ' the saved file still has a MyTasks root.
             xRoot.RemoveAll()
@@ -113,7 +126,7 @@ Public Class F_Settings
     End Sub
 
     Private Sub txtDefaultMap_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDefaultMap.MouseHover
-        ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
+        If fi_DefaultMap IsNot Nothing Then ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
     End Sub
 
     ''' <summary>

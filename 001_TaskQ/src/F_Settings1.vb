@@ -19,14 +19,20 @@ Public Class F_Settings1
         End If
         ' Any Run entry named after this product is removed each time the dialog opens; False
         ' means no error if it is absent.
-        My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
+        Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+            keyRun.DeleteValue(Application.ProductName, False)
+        End Using
 
         ' Get all the settings
         cbxStartTaskQWithMindManager.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", Nothing))
         cbxStartTaskQWithWindows.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", Nothing))
         cbxCheckTasksWhenMindManagerStarts.Checked = CBool(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing))
-        fi_DefaultMap = New FileInfo(f_GetDefaultTargetMap)
-        txtDefaultMap.Text = fi_DefaultMap.Name
+        ' With no default map stored the box stays empty, as f_GetDefaultTargetMap has said why.
+        Dim strDefaultMap As String = f_GetDefaultTargetMap()
+        If strDefaultMap <> "" Then
+            fi_DefaultMap = New FileInfo(strDefaultMap)
+            txtDefaultMap.Text = fi_DefaultMap.Name
+        End If
     End Sub
 
     Private Sub cbxStartTaskQWithMindManager_CheckedChanged(sender As Object, e As EventArgs) Handles cbxStartTaskQWithMindManager.CheckedChanged
@@ -38,15 +44,21 @@ Public Class F_Settings1
             ' These are written as DWORD 1 or 0.
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.DWord)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue("Task-Q", False)
+            End Using
         ElseIf cbxStartTaskQWithMindManager.Checked = False Then
             cbxStartTaskQWithWindows.Checked = True
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.DWord)
             If MindManagerIs32Bit = True Then
-                My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
+                Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                    keyRun.SetValue("Task-Q", TaskQApplicationPath32Bit)
+                End Using
             ElseIf MindManagerIs32Bit = False Then
-                My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath64Bit)
+                Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                    keyRun.SetValue("Task-Q", TaskQApplicationPath64Bit)
+                End Using
             End If
         End If
     End Sub
@@ -57,16 +69,22 @@ Public Class F_Settings1
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, RegistryValueKind.DWord)
             If MindManagerIs32Bit = True Then
-                My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath32Bit)
+                Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                    keyRun.SetValue("Task-Q", TaskQApplicationPath32Bit)
+                End Using
             ElseIf MindManagerIs32Bit = False Then
-                My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue("Task-Q", TaskQApplicationPath64Bit)
+                Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                    keyRun.SetValue("Task-Q", TaskQApplicationPath64Bit)
+                End Using
             End If
 
         ElseIf cbxStartTaskQWithWindows.Checked = False Then
             cbxStartTaskQWithMindManager.Checked = True
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, RegistryValueKind.DWord)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Task-Q", False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue("Task-Q", False)
+            End Using
         End If
     End Sub
 
@@ -81,11 +99,11 @@ Public Class F_Settings1
     Private Sub llClearTaskQ_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llClearTaskQ.LinkClicked
         ' Load the queuefile, clear everything, save the file
         Dim xmlDoc As New XmlDocument
-        ' Load sits outside the Try, so a missing or malformed queue file is not caught here.
-        xmlDoc.Load(Connect.strFileXmlTaskQueueList)
-        Dim rootNode As XmlNode
-        rootNode = xmlDoc.SelectSingleNode("MyTasks")
         Try
+            ' A missing or malformed queue file is reported by the Catch too.
+            xmlDoc.Load(Connect.strFileXmlTaskQueueList)
+            Dim rootNode As XmlNode
+            rootNode = xmlDoc.SelectSingleNode("MyTasks")
             ' RemoveAll drops the children and attributes of MyTasks but keeps the element, so the
             ' saved file still has its root. If there is no MyTasks node, the failure is reported
             ' by the Catch.
@@ -111,7 +129,7 @@ Public Class F_Settings1
 
     Private Sub txtDefaultMap_MouseHover(sender As Object, e As EventArgs) Handles txtDefaultMap.MouseHover
         ' The hover shows the full path that the text box leaves out.
-        ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
+        If fi_DefaultMap IsNot Nothing Then ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
     End Sub
 
     Public Function f_GetDefaultTargetMap() As String

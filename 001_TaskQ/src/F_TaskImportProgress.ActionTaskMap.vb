@@ -5,14 +5,15 @@ Partial Public Class F_TaskImportProgress
 
     ''' <summary>
     ''' Opens the map and puts each queued task for it under the map's target topic, made from the
-    ''' task's map part, with its fields; then saves and closes the map.
+    ''' task's map part, with its fields; then saves and closes the map and takes those tasks out
+    ''' of the queue.
     ''' </summary>
     Private Sub ActionTaskMap(ByVal strMapPath As String)
         Dim O_Document As Document = Connect.O_TaskQMm.AllDocuments.Open(strMapPath)
         Dim O_Target As Topic = M_MoveTopic.F_TargetTopic(O_Document)
         Dim xmlQueue As New XmlDocument
         xmlQueue.Load(Connect.strFileXmlTaskQueueList)
-        For Each xmlTask As XmlElement In xmlQueue.SelectNodes("MyTasks/Task")
+        For Each xmlTask As XmlElement In xmlQueue.SelectNodes("MyTasks/Task").Cast(Of XmlElement).ToList()
             If xmlTask.GetAttribute("TargetMapPath") = strMapPath Then
                 Dim strMapPart As String = F_MapPartPath(xmlTask.GetAttribute("TaskMapPart"))
                 Dim O_Topic As Topic
@@ -23,11 +24,15 @@ Partial Public Class F_TaskImportProgress
                     O_Topic = O_Target.SubTopics.AddSubTopic(xmlTask.GetAttribute("Description"))
                 End If
                 ApplyTaskFields(O_Topic, xmlTask)
-                pbTasks.PerformStep()
+                xmlTask.ParentNode.RemoveChild(xmlTask)
+                BackgroundWorker1.ReportProgress(0, pbTasks)
             End If
         Next
         O_Document.Save()
         O_Document.Close()
+        ' The map's tasks leave the queue once it is saved, so that a map that fails later, or a
+        ' cancelled import, leaves queued just the tasks not yet imported.
+        xmlQueue.Save(Connect.strFileXmlTaskQueueList)
     End Sub
 
     ''' <summary>A map part named in the queue: a file in the Task-Q map parts, or a full path.</summary>

@@ -6,29 +6,29 @@ Public Class F_TaskImportProgress
 
     Private Sub bgw_DoWOrk(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
-        ' Both maximums come from module state filled by ImportTaskQ; with Step 1, pbMaps reaches
-        ' its maximum after one step per distinct map.
-        pbMaps.Maximum = arrTargetMapList.Count
-        pbTasks.Maximum = iTaskCount
-
-        pbMaps.Value = 0
-        pbTasks.Value = 0
-
         Try
 
             Try
 
                 For Each map As String In arrTargetMapList
 
+                    ' Closing the dialog stops the import before the next map.
+                    If BackgroundWorker1.CancellationPending Then
+                        e.Cancel = True
+                        Exit For
+                    End If
                     'backgroundworker handler.
                     ActionTaskMap(map)
                     'Increment the maps progress bar by one to show we've cleared it down.
-                    pbMaps.PerformStep()
+                    BackgroundWorker1.ReportProgress(0, pbMaps)
 
                 Next
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+                ' A failed map ends the import as a cancelled one: its tasks and those of the
+                ' maps after it stay queued.
+                e.Cancel = True
             End Try
 
         Catch ex As Exception
@@ -38,16 +38,26 @@ Public Class F_TaskImportProgress
 
     End Sub
 
+    ''' <summary>The bars are stepped here, on the dialog's thread, for the worker.</summary>
+    Private Sub bgw_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        CType(e.UserState, ProgressBar).PerformStep()
+    End Sub
+
     Private Sub bgw_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        ' 1 is DialogResult.OK; setting it closes the modal form so ShowDialog returns.
-        DialogResult = 1
+        ' 1 is DialogResult.OK and 2 Cancel; setting it closes the modal form so ShowDialog returns.
+        If e.Cancelled Then
+            DialogResult = 2
+        Else
+            DialogResult = 1
+        End If
     End Sub
     Private Sub cancelAsyncButton_Click( _
             ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
             Handles Me.FormClosing
 
-        If (BackgroundWorker1.WorkerSupportsCancellation = True) Then
+        ' Only a close while the worker runs cancels it; the close that completion makes keeps OK.
+        If BackgroundWorker1.IsBusy AndAlso (BackgroundWorker1.WorkerSupportsCancellation = True) Then
 
             ' Cancel the asynchronous operation.
             BackgroundWorker1.CancelAsync()
@@ -61,8 +71,17 @@ Public Class F_TaskImportProgress
 
         InitializeComponent()
 
+        ' Both maximums come from module state filled by ImportTaskQ; with Step 1, pbMaps reaches
+        ' its maximum after one step per distinct map.
+        pbMaps.Maximum = arrTargetMapList.Count
+        pbTasks.Maximum = iTaskCount
+
+        pbMaps.Value = 0
+        pbTasks.Value = 0
+
         'Run our processing thread
         BackgroundWorker1.WorkerSupportsCancellation = True
+        BackgroundWorker1.WorkerReportsProgress = True
         If BackgroundWorker1.IsBusy <> True Then
             'start the background worker running (we've fired it async).
             BackgroundWorker1.RunWorkerAsync()

@@ -80,8 +80,8 @@ Module F_TaskQImport
     End Sub
 
     ''' <summary>
-    ''' ShowDialog blocks until the form closes; the queue is then emptied whatever the dialog
-    ''' result.
+    ''' ShowDialog blocks until the form closes; the queue is emptied only when every map was
+    ''' imported. A closed dialog or a failed map leaves queued the tasks not yet imported.
     ''' </summary>
     Private Sub PurgeTaskList()
 
@@ -89,10 +89,10 @@ Module F_TaskQImport
 
             Dim frm As F_TaskImportProgress
             frm = New F_TaskImportProgress
-            frm.ShowDialog()
-
-            ClearXMLTaskList()
-            MsgBox("Tasks have been distributed!", vbInformation, "Task-Q Tasks Distributed")
+            If frm.ShowDialog() = DialogResult.OK Then
+                ClearXMLTaskList()
+                MsgBox("Tasks have been distributed!", vbInformation, "Task-Q Tasks Distributed")
+            End If
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -104,9 +104,13 @@ Public Class F_Advanced
         Me.InitialiseTargetMapList()
 
         ' This runs after the list load, so this name overrides the combo text chosen from the
-        ' Default attribute. FileInfo.Name is the file name without its folder.
-        Dim pInfo As New System.IO.FileInfo(M_Main.f_GetDefaultTargetMap)
-        Me.cboTargetMap.Text = pInfo.Name
+        ' Default attribute. FileInfo.Name is the file name without its folder. With no default
+        ' map stored the list's choice stays, as f_GetDefaultTargetMap has said why.
+        Dim strDefaultMap As String = M_Main.f_GetDefaultTargetMap
+        If strDefaultMap <> "" Then
+            Dim pInfo As New System.IO.FileInfo(strDefaultMap)
+            Me.cboTargetMap.Text = pInfo.Name
+        End If
   
     End Sub
 
@@ -297,6 +301,7 @@ Public Class F_Advanced
 
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                OFD.Dispose()
                 Return
             End Try
             OFD.Dispose()
@@ -304,8 +309,13 @@ Public Class F_Advanced
             OFD.Dispose()
         End If
 
-        ' The list reloads even when the file dialog was cancelled.
+        ' The list reloads even when the file dialog was cancelled. The reload shows the default
+        ' map, so a map just chosen is shown and used again.
         Me.InitialiseTargetMapList()
+        If OFD.FileName <> "" Then
+            Me.cboTargetMap.Text = M_Main.strNameTargetMap
+            M_Main.strPathTargetMap = New System.IO.FileInfo(OFD.FileName).FullName
+        End If
 
     End Sub
 
@@ -375,7 +385,7 @@ Public Class F_Advanced
             ' written as empty strings.
             If strClipBoardText.Length > 0 Then
                 If M_Main.boolClipboardHyperlink Then
-                    If strClipBoardText.ToLower.StartsWith("www.") Or strClipBoardText.ToLower.StartsWith("http://") Or strClipBoardText.ToLower.StartsWith("https://") Then
+                    If strClipBoardText.ToLower.StartsWith("www.") Or strClipBoardText.ToLower.StartsWith("http://") Or strClipBoardText.ToLower.StartsWith("https://") Or strClipBoardText.ToLower.StartsWith("ftp") Or strClipBoardText.ToLower.StartsWith("mailto") Then
                         NewTask.SetAttribute("Url", strClipBoardText)
                     End If
                 Else
@@ -456,12 +466,16 @@ Public Class F_Advanced
 
             Dim dir As New System.IO.DirectoryInfo(CType(e.Node.Tag, String))
 
-            For Each aFile As System.IO.FileInfo In dir.GetFiles()
-                Dim newNode As New TreeNode(aFile.Name)
-                newNode.Tag = aFile.FullName
-                newNode.ImageIndex = 1
-                e.Node.Nodes.Add(newNode)
-            Next
+            Try
+                For Each aFile As System.IO.FileInfo In dir.GetFiles()
+                    Dim newNode As New TreeNode(aFile.Name)
+                    newNode.Tag = aFile.FullName
+                    newNode.ImageIndex = 1
+                    e.Node.Nodes.Add(newNode)
+                Next
+            Catch ex As UnauthorizedAccessException
+                ' As in Fill, a folder the user has no access to shows no files.
+            End Try
             Me.TreeView1.EndUpdate()
 
         End If

@@ -44,7 +44,8 @@ Public Class F_App
         'CheckUpdate
         Dim Thread1 As New System.Threading.Thread(AddressOf CheckUpdates1)
         ' The update check runs on its own thread so a slow check does not hold up startup. Its
-        ' dialog is raised from that thread.
+        ' dialog is raised from that thread, which as a background thread ends with the program.
+        Thread1.IsBackground = True
         Thread1.Start()
 
         'Create Task-Q Directory if it doesn't already exist and copy templates

@@ -19,8 +19,12 @@ Public Class F_Settings
         Me.cbxCheckTasksWhenMindManagerStarts.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", Nothing)
         Me.cbxMinimize.Checked = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQMinimized", Nothing)
         ' The full path is kept for the hover tooltip, while the box shows only the file name.
-        fi_DefaultMap = New FileInfo(M_Main.f_GetDefaultTargetMap)
-        Me.txtDefaultMap.Text = fi_DefaultMap.Name
+        ' With no default map stored the box stays empty, as f_GetDefaultTargetMap has said why.
+        Dim strDefaultMap As String = M_Main.f_GetDefaultTargetMap()
+        If strDefaultMap <> "" Then
+            fi_DefaultMap = New FileInfo(strDefaultMap)
+            Me.txtDefaultMap.Text = fi_DefaultMap.Name
+        End If
         Me.cbShow.Text = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)
         ' Each cached letter is read after its Text is set. It is the fallback when a later pick
         ' duplicates another hotkey.
@@ -41,14 +45,18 @@ Public Class F_Settings
             ' its handler, which re-checks this box; that raises no second event because it is
             ' already checked. Passing False to DeleteValue means a missing Run entry raises no
             ' error.
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue(Application.ProductName, False)
+            End Using
         ElseIf Not cbxStartTaskQWithMindManager.Checked Then
             cbxStartTaskQWithWindows.Checked = True
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.DWord)
             ' The Run entry holds the executable path under the product name, so Windows starts
             ' the app at logon.
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.SetValue(Application.ProductName, Application.ExecutablePath)
+            End Using
         End If
 
     End Sub
@@ -58,13 +66,17 @@ Public Class F_Settings
             cbxStartTaskQWithMindManager.Checked = False
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 0, Microsoft.Win32.RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 1, Microsoft.Win32.RegistryValueKind.DWord)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.SetValue(Application.ProductName, Application.ExecutablePath)
+            End Using
         ElseIf Not cbxStartTaskQWithWindows.Checked Then
             ' Re-checking here keeps exactly one startup mode selected after any user change.
             cbxStartTaskQWithMindManager.Checked = True
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0, Microsoft.Win32.RegistryValueKind.DWord)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1, Microsoft.Win32.RegistryValueKind.DWord)
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName, False)
+            Using keyRun As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                keyRun.DeleteValue(Application.ProductName, False)
+            End Using
         End If
 
     End Sub
@@ -80,10 +92,11 @@ Public Class F_Settings
 
     Private Sub llClearTaskQ_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llClearTaskQ.LinkClicked
         Dim doc As XmlDocument = New XmlDocument
-        doc.Load(M_Main.strFileXmlTaskQueueList)
-
-        Dim node As XmlNode = doc.SelectSingleNode("MyTasks")
         Try
+            ' A missing or malformed queue file is reported by the Catch too.
+            doc.Load(M_Main.strFileXmlTaskQueueList)
+
+            Dim node As XmlNode = doc.SelectSingleNode("MyTasks")
             ' RemoveAll strips every child task and attribute but keeps the MyTasks element, so
             ' the file still loads. A file without MyTasks gives Nothing here, and the resulting
             ' error is shown instead of the success message.
@@ -111,7 +124,7 @@ Public Class F_Settings
     End Sub
 
     Private Sub txtDefaultMap_MouseHover(sender As System.Object, e As System.EventArgs) Handles txtDefaultMap.MouseHover
-        ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
+        If fi_DefaultMap IsNot Nothing Then ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
     End Sub
 
     Private Sub cbShow_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbShow.SelectedValueChanged

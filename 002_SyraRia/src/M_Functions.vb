@@ -5,13 +5,16 @@ Module M_Functions
     Private strMindManagerVersion As String = "22"
     ''' <summary>
     ''' The registry path is fixed to version 22 of the tool. The path comes from the
-    ''' LocalLibraryDirectory value under that user's Settings key.
+    ''' LocalLibraryDirectory value under that user's Settings key; without that key (another
+    ''' version installed) it is empty, as it is without the value.
     ''' </summary>
     Function F_MindManagerLibraryPath() As String
 
         Dim strMindManagerLibraryPath As String = String.Empty
         Dim strRegSettings As String = "Software\Mindjet\MindManager\" & strMindManagerVersion & "\Settings"
-        strMindManagerLibraryPath = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(strRegSettings, RegistryKeyPermissionCheck.ReadSubTree).GetValue("LocalLibraryDirectory")
+        Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(strRegSettings, RegistryKeyPermissionCheck.ReadSubTree)
+        strMindManagerLibraryPath = RegKey?.GetValue("LocalLibraryDirectory")
+        RegKey?.Close()
         Return strMindManagerLibraryPath
     End Function
     Function F_MindManagerMapPartPath() As String
