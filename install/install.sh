@@ -5,9 +5,9 @@
 set -eu
 root=$(cd "$(dirname "$0")/.." && pwd)
 dest="/Norritro Limited/TaskQ"
-env -u http_proxy -u https_proxy dotnet build "$root/002_SyraRia/src/SyraRia.vbproj" -c Release -nologo -v q
+env -u http_proxy -u https_proxy dotnet build "$root/src/SyraRia/SyraRia.vbproj" -c Release -nologo -v q
 mkdir -p "$dest"
-cp -r "$root/002_SyraRia/src/bin/Release/net48/." "$dest/"
+cp -r "$root/src/SyraRia/bin/Release/net48/." "$dest/"
 cp "$root"/install/data/*.mmmp "$root"/install/data/*.mmap "$root"/install/data/*.ico "$dest/"
 mkdir -p "$HOME/.config/TaskQ/XML" "$HOME/Norritro/TaskQ" "$HOME/Mindjet/Library"
 cp -n "$root/install/data/TaskQueue.xml" "$root/install/data/TargetMapList.xml" "$HOME/.config/TaskQ/XML/"
