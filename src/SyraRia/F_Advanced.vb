@@ -187,7 +187,7 @@ Public Class F_Advanced
 
     End Sub
 
-    Private Sub dtpStartDate_ValueChanged(sender As Object, e As EventArgs) Handles dtpDate.ValueChanged
+    Private Sub dtpDate_ValueChanged(sender As Object, e As EventArgs) Handles dtpDate.ValueChanged
         M_Main.datTaskDate = Me.dtpDate.Value.ToShortDateString
     End Sub
 

@@ -42,7 +42,7 @@ Public Class F_App
 
     Private Sub EnsureFileAccessability()
         'CheckUpdate
-        Dim Thread1 As New System.Threading.Thread(AddressOf CheckUpdates1)
+        Dim Thread1 As New System.Threading.Thread(AddressOf OfferUpdate)
         ' The update check runs on its own thread so a slow check does not hold up startup. Its
         ' dialog is raised from that thread, which as a background thread ends with the program.
         Thread1.IsBackground = True
@@ -127,7 +127,7 @@ Public Class F_App
 
     End Sub 'Process WINMSG sent to window
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles tsExit.Click
+    Private Sub tsExit_Click(sender As Object, e As EventArgs) Handles tsExit.Click
 
         Me.Close()
 
@@ -202,7 +202,7 @@ Public Class F_App
         End Try
     End Sub
 
-    Sub CheckUpdates1()
+    Sub OfferUpdate()
         If CheckUpdates() Then
             If MessageBox.Show("There is a Task-Q update available!" & vbNewLine & vbNewLine & "Do you want to download it now?", "Task-Q Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.ServiceNotification) = Windows.Forms.DialogResult.Yes Then
                 Try
@@ -215,13 +215,13 @@ Public Class F_App
     End Sub
 
     ' Get KeyCode from String
-    Private Function GetKeyCode1(S As String) As Keys
+    Private Function GetKeyCode(S As String) As Keys
         ' Text the converter cannot parse gives Keys.None rather than an error.
         Dim KConverter As New KeysConverter
         Try
-            GetKeyCode1 = KConverter.ConvertFromString(S)
+            GetKeyCode = KConverter.ConvertFromString(S)
         Catch
-            GetKeyCode1 = Keys.None
+            GetKeyCode = Keys.None
         End Try
     End Function
 
@@ -232,13 +232,13 @@ Public Class F_App
     ''' </summary>
     Public Shared Sub RegisterHotKeys()
         'Register Hotkeys - Open Task-Q 
-        RegisterHotKey(F_App.Handle, 100, 3, F_App.GetKeyCode1(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)))
+        RegisterHotKey(F_App.Handle, 100, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)))
 
         'Register Hotkeys - Close Task-Q 
-        RegisterHotKey(F_App.Handle, 200, 3, F_App.GetKeyCode1(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", Nothing)))
+        RegisterHotKey(F_App.Handle, 200, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", Nothing)))
 
         'Register Hotkeys - Hide Task-Q 
-        RegisterHotKey(F_App.Handle, 300, 3, F_App.GetKeyCode1(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", Nothing)))
+        RegisterHotKey(F_App.Handle, 300, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", Nothing)))
     End Sub
 
     Public Shared Sub UnRegisterHotKeys()

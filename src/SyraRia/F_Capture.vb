@@ -27,7 +27,7 @@ Public Class F_Capture
     Public Shared Function ReleaseCapture() As Boolean
     End Function
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, _
+    Private Sub F_Capture_MouseDown(ByVal sender As Object, _
       ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         'Dragable
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -86,7 +86,7 @@ Public Class F_Capture
         End If
     End Sub
 
-    Private Sub txtTopicText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTaskDescription.TextChanged
+    Private Sub txtTaskDescription_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTaskDescription.TextChanged
         'Only allow the Add button to be enabled when there is some Topic Text
         If txtTaskDescription.Text.Length > 0 Then
             btnAdd.Enabled = True
@@ -182,7 +182,7 @@ Public Class F_Capture
         End Try
     End Sub
 
-    Private Sub txtTopicText_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTaskDescription.KeyPress
+    Private Sub txtTaskDescription_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTaskDescription.KeyPress
         If e.KeyChar = ChrW(13) Then
             btnAdd.PerformClick()
         End If

@@ -127,7 +127,7 @@ Public Class F_Settings
         If fi_DefaultMap IsNot Nothing Then ToolTip1.Show(fi_DefaultMap.FullName, txtDefaultMap)
     End Sub
 
-    Private Sub cbShow_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbShow.SelectedValueChanged
+    Private Sub cbShow_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbShow.SelectedValueChanged
         ' A letter already used by Hide or Exit reverts to the one loaded with the form, and that
         ' letter is what gets stored.
         If cbShow.Text = cbHide.Text Or cbShow.Text = cbExit.Text Then
@@ -136,14 +136,14 @@ Public Class F_Settings
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", cbShow.Text, Microsoft.Win32.RegistryValueKind.String)
     End Sub
 
-    Private Sub cbHide_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbHide.SelectedValueChanged
+    Private Sub cbHide_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbHide.SelectedValueChanged
         If cbHide.Text = cbShow.Text Or cbHide.Text = cbExit.Text Then
             cbHide.Text = cbHideValue
         End If
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", cbHide.Text, Microsoft.Win32.RegistryValueKind.String)
     End Sub
 
-    Private Sub cbExit_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbExit.SelectedValueChanged
+    Private Sub cbExit_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles cbExit.SelectedValueChanged
         If cbExit.Text = cbShow.Text Or cbExit.Text = cbHide.Text Then
             cbExit.Text = cbExitValue
         End If

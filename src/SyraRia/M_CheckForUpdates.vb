@@ -57,7 +57,7 @@ Module M_CheckForUpdates
     End Function
 
 
-    Public Sub CheckUpdates1()
+    Public Sub OfferUpdate()
         If CheckUpdates() = True Then
             ' The default button is No, so pressing Enter declines the download.
             If MessageBox.Show("There is a Task-Q update available!" & vbCrLf & vbCrLf & "Do you want to download it now?", "Task-Q Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.ServiceNotification) = DialogResult.Yes Then

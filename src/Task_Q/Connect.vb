@@ -25,7 +25,7 @@ Partial Public Class Connect
     Dim second As Integer = 0
 
     Public RegKeyTaskQSettings As RegistryKey
-    Public O_RibbonTabTaskQ As ribbonTab
+    Public O_RibbonTabTaskQ As RibbonTab
     Dim O_RibbonGroupTaskQ As RibbonGroup
     Public WithEvents cmdUpdateInbox As Command
     Public WithEvents cmdUserGuide As Command

@@ -37,12 +37,12 @@ Public Class F_MoveTopic
     Private Sub InitialiseTargetMapList()
         Me.cboTargetMaps.Items.Clear()
         Try
-            Dim xmlDoc3 As New XmlDocument()
-            xmlDoc3.XmlResolver = Nothing
-            xmlDoc3.Load(Connect.strFileXmlTargetMapList)
+            Dim xmlDoc As New XmlDocument()
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.Load(Connect.strFileXmlTargetMapList)
 
             ' Store all mindmap list
-            Dim xListTargetMaps As XmlNode = xmlDoc3.SelectSingleNode("TargetMaps")
+            Dim xListTargetMaps As XmlNode = xmlDoc.SelectSingleNode("TargetMaps")
             ' Each child needs FileName and Default attributes; a missing one throws and stops the
             ' loop, keeping entries already added.
             For Each xNodeTargetMap As XmlNode In xListTargetMaps
@@ -69,12 +69,12 @@ Public Class F_MoveTopic
     End Sub
 
     Private Sub cboTargetMaps_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboTargetMaps.SelectedIndexChanged
-        Dim xmlDoc3 As New XmlDocument()
-        xmlDoc3.XmlResolver = Nothing
-        xmlDoc3.Load(Connect.strFileXmlTargetMapList)
+        Dim xmlDoc As New XmlDocument()
+        xmlDoc.XmlResolver = Nothing
+        xmlDoc.Load(Connect.strFileXmlTargetMapList)
 
         ' Store all mindmap list
-        Dim xListTargetMaps As XmlNode = xmlDoc3.SelectSingleNode("TargetMaps")
+        Dim xListTargetMaps As XmlNode = xmlDoc.SelectSingleNode("TargetMaps")
 
         For Each xNodeTargetMap As XmlNode In xListTargetMaps
             ' Matched by file name only: if names repeat, the last path wins; if none match, the

@@ -117,10 +117,10 @@ Public Class F_Settings1
     End Sub
 
     Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
-        Dim ofdSelectXMindFile As New OpenFileDialog
+        Dim ofdSelectMapFile As New OpenFileDialog
         Dim strSettings As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
-        If ofdSelectXMindFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            fi_DefaultMap = New FileInfo(ofdSelectXMindFile.FileName)
+        If ofdSelectMapFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+            fi_DefaultMap = New FileInfo(ofdSelectMapFile.FileName)
             txtDefaultMap.Text = fi_DefaultMap.Name
             ' The full path is stored, while the box shows only the file name.
             My.Computer.Registry.SetValue(strSettings, "UserDefinedDefaultTaskInboxMap", fi_DefaultMap.FullName, RegistryValueKind.String)

@@ -6,7 +6,7 @@ Public Class F_Splash
     Friend BShowAsAboutDialogue As Boolean = False
 
     '========================================================================
-    Private Sub frmSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub F_Splash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' ==============================================================
         'set up text for labels, tips, and license text
         ' ==============================================================
@@ -129,7 +129,7 @@ Public Class F_Splash
         p_SaveAndClose()
     End Sub
     '========================================================================
-    Private Sub frmSplash_KeyDown(ByVal oSender As Object, ByVal oKeyEventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub F_Splash_KeyDown(ByVal oSender As Object, ByVal oKeyEventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         p_ConsumeF1Key(oKeyEventArgs)
     End Sub
     '========================================================================

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class F_TaskImportProgress
 
-    Private Sub bgw_DoWOrk(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+    Private Sub bgw_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Try
 
@@ -51,7 +51,7 @@ Public Class F_TaskImportProgress
             DialogResult = 1
         End If
     End Sub
-    Private Sub cancelAsyncButton_Click( _
+    Private Sub F_TaskImportProgress_FormClosing( _
             ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
             Handles Me.FormClosing

@@ -55,7 +55,7 @@ Module M_CheckForUpdates
 
         Dim strMyDownload As String
         Dim strWebSite As String
-        Dim boolInternetConnection As Boolean
+        Dim boolUpdateAvailable As Boolean
 
         strWebSite = "https://www.updates.example"
         ' A marker file named for the running version; its presence means this version is current.
@@ -68,19 +68,19 @@ Module M_CheckForUpdates
 
                 If UrlIsValid(strMyDownload) = True Then
                     'The file exists so there's no update to do yet.
-                    boolInternetConnection = False
+                    boolUpdateAvailable = False
                 Else
                     ' Site reachable but no marker for this version, so an update is reported.
-                    boolInternetConnection = True
+                    boolUpdateAvailable = True
                 End If
 
             Case Else
                 'Can't connect to the web server.
-                boolInternetConnection = False
+                boolUpdateAvailable = False
 
         End Select
 
-        CheckUpdates = boolInternetConnection
+        CheckUpdates = boolUpdateAvailable
 
     End Function
 
