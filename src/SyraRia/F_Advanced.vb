@@ -247,7 +247,6 @@ Public Class F_Advanced
 
     Private Sub pbAddTargetMap_Click(sender As Object, e As EventArgs) Handles pbAddTargetMap.Click
 
-        Dim blnAddToList As Boolean = True
         Dim OFD As New System.Windows.Forms.OpenFileDialog
 
         OFD.Title = "Select New Target Map"
@@ -284,9 +283,7 @@ Public Class F_Advanced
                 Next
 
                 If ListContainsItem Then
-                    If ListContainsItem = blnAddToList Then
-                        MsgBox("This file already exists in the Target Map List", MsgBoxStyle.Information, "Target Map Already Listed")
-                    End If
+                    MsgBox("This file already exists in the Target Map List", MsgBoxStyle.Information, "Target Map Already Listed")
                 Else
                     ' Name and FileName hold the same value. Removal matches on Name, and
                     ' selection matches on FileName.

@@ -226,19 +226,19 @@ Public Class F_App
     End Function
 
     ''' <summary>
-    ''' Modifier 3 is MOD_ALT Or MOD_CONTROL, so every hotkey is Ctrl+Alt plus the key stored in the
+    ''' The modifiers MOD_ALT Or MOD_CONTROL make every hotkey Ctrl+Alt plus the key stored in the
     ''' registry. The ids 100, 200 and 300 must match the cases in WndProc and the ids in
     ''' UnRegisterHotKeys.
     ''' </summary>
     Public Shared Sub RegisterHotKeys()
         'Register Hotkeys - Open Task-Q 
-        RegisterHotKey(F_App.Handle, 100, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)))
+        RegisterHotKey(F_App.Handle, 100, MOD_ALT Or MOD_CONTROL, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", Nothing)))
 
         'Register Hotkeys - Close Task-Q 
-        RegisterHotKey(F_App.Handle, 200, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", Nothing)))
+        RegisterHotKey(F_App.Handle, 200, MOD_ALT Or MOD_CONTROL, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", Nothing)))
 
         'Register Hotkeys - Hide Task-Q 
-        RegisterHotKey(F_App.Handle, 300, 3, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", Nothing)))
+        RegisterHotKey(F_App.Handle, 300, MOD_ALT Or MOD_CONTROL, F_App.GetKeyCode(Registry.GetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", Nothing)))
     End Sub
 
     Public Shared Sub UnRegisterHotKeys()
@@ -251,7 +251,7 @@ Public Class F_App
         Dim strRegKey As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
 
         ' check a single value
-        If My.Computer.Registry.GetValue(strRegKey.ToString, "LastMapPartIndexValue", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(strRegKey, "LastMapPartIndexValue", Nothing) Is Nothing Then
             ' A value of 1 is written only when none exists, so a saved index is kept.
             Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "LastMapPartIndexValue", 1)
         End If

@@ -183,7 +183,7 @@ Public Class F_Capture
     End Sub
 
     Private Sub txtTaskDescription_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTaskDescription.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             btnAdd.PerformClick()
         End If
     End Sub

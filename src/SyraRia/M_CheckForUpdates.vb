@@ -13,10 +13,8 @@ Module M_CheckForUpdates
     ''' version. An unreachable site reports no update.
     ''' </summary>
     Public Function CheckUpdates() As Boolean
-        Dim boolValidate As Boolean = True
         Dim strURL As String = "https://www.taskvendor.example/addin_updates/TQ." & Version() & ".txt"
-        Dim boolURLIsValid = UrlIsValid("https://www.taskvendor.example")
-        If boolURLIsValid = boolValidate Then
+        If UrlIsValid("https://www.taskvendor.example") Then
             If UrlIsValid(strURL) Then
                 Return False
             Else

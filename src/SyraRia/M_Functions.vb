@@ -10,18 +10,15 @@ Module M_Functions
     ''' </summary>
     Function F_MindManagerLibraryPath() As String
 
-        Dim strMindManagerLibraryPath As String = String.Empty
         Dim strRegSettings As String = "Software\Mindjet\MindManager\" & strMindManagerVersion & "\Settings"
         Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(strRegSettings, RegistryKeyPermissionCheck.ReadSubTree)
-        strMindManagerLibraryPath = RegKey?.GetValue("LocalLibraryDirectory")
+        Dim strMindManagerLibraryPath As String = RegKey?.GetValue("LocalLibraryDirectory")
         RegKey?.Close()
         Return strMindManagerLibraryPath
     End Function
     Function F_MindManagerMapPartPath() As String
-        Dim strMindManagerMapParts As String = String.Empty
         ' The trailing backslash lets callers append a map-part file name directly.
-        strMindManagerMapParts = F_MindManagerLibraryPath() & "\Map Parts\"
-        Return strMindManagerMapParts
+        Return F_MindManagerLibraryPath() & "\Map Parts\"
     End Function
 
 End Module

@@ -106,7 +106,7 @@ Module M_Main
         'Do we have a reg value?
         Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim strDefault As String = ""
-        If Not My.Computer.Registry.GetValue(str_RegPath.ToString, "DefaultTaskInboxMap", Nothing) Is Nothing Then
+        If Not My.Computer.Registry.GetValue(str_RegPath, "DefaultTaskInboxMap", Nothing) Is Nothing Then
             strDefault = Microsoft.Win32.Registry.GetValue(str_RegPath, "DefaultTaskInboxMap", "")
         Else
             MsgBox("There is an issue locating the Default Task-Q Inbox Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")
@@ -121,10 +121,10 @@ Module M_Main
         'Do we have a reg value?
         Dim str_RegPath As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim strDefault As String = ""
-        If Not My.Computer.Registry.GetValue(str_RegPath.ToString, "UserDefinedDefaultTaskInboxMap", Nothing) = "" Then
+        If Not My.Computer.Registry.GetValue(str_RegPath, "UserDefinedDefaultTaskInboxMap", Nothing) = "" Then
             strDefault = Microsoft.Win32.Registry.GetValue(str_RegPath, "UserDefinedDefaultTaskInboxMap", "")
         Else
-            If Not My.Computer.Registry.GetValue(str_RegPath.ToString, "DefaultTaskInboxMap", Nothing) = "" Then
+            If Not My.Computer.Registry.GetValue(str_RegPath, "DefaultTaskInboxMap", Nothing) = "" Then
                 strDefault = Microsoft.Win32.Registry.GetValue(str_RegPath, "DefaultTaskInboxMap", "")
             Else
                 MsgBox("There is an issue locating the Default Task-Q Inbox Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")

@@ -171,30 +171,30 @@ Partial Public Class Connect
         ' CreateSubKey opens the key if it exists, so it is safe to call on every start. Each
         ' value below is written only when missing, so user changes are kept.
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Norritro\TaskQ\Settings").Close()
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "StartTaskQCaptureWithMindManager", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "StartTaskQCaptureWithMindManager", Nothing) Is Nothing Then
             ' Integer values are stored as DWORDs, which the Boolean conversions elsewhere read as
             ' 0 for False and nonzero for True.
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithMindManager", 1)
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "StartTaskQCaptureWithWindows", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "StartTaskQCaptureWithWindows", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "StartTaskQCaptureWithWindows", 0)
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "PurgeTaskQOnMindManagerStart", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "PurgeTaskQOnMindManagerStart", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "PurgeTaskQOnMindManagerStart", 0)
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "LicenseKey", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "LicenseKey", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "LicenseKey", "Trial")
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "strHotKeyOpen", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "strHotKeyOpen", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyOpen", "T")
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "strHotKeyHide", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "strHotKeyHide", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyHide", "H")
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "strHotKeyClose", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "strHotKeyClose", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "strHotKeyClose", "C")
         End If
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "LastMapPartIndexValue", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "LastMapPartIndexValue", Nothing) Is Nothing Then
             Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings", "LastMapPartIndexValue", 1)
         End If
     End Sub
@@ -276,13 +276,13 @@ Partial Public Class Connect
             cmdUpdateInbox.LargeImagePath = strDirectoryAddin & "inbox_full.ico"
             cmdUpdateInbox.Caption = "Import Queued Tasks (" & F_TaskQImport.CountTasks & ")"
             cmdUpdateInbox.ToolTip = "Imports all outstanding Tasks in the queue to their respective Target Maps" _
-               & Chr(13) & "There are currently (" & F_TaskQImport.CountTasks & ") Tasks waiting!" & Chr(10) & "Distribute outstanding Tasks"
+               & vbCr & "There are currently (" & F_TaskQImport.CountTasks & ") Tasks waiting!" & vbLf & "Distribute outstanding Tasks"
             pEnabled = True
         Else
             cmdUpdateInbox.LargeImagePath = strDirectoryAddin & "inbox_empty.ico"
             cmdUpdateInbox.Caption = "Import Queued Tasks (" & F_TaskQImport.CountTasks & ")"
             cmdUpdateInbox.ToolTip = "Imports all outstanding Tasks in the queue to their respective Target Maps" _
-                & Chr(13) & "There are currently (" & F_TaskQImport.CountTasks & ") Tasks waiting!" & Chr(10) & "Distribute outstanding Tasks"
+                & vbCr & "There are currently (" & F_TaskQImport.CountTasks & ") Tasks waiting!" & vbLf & "Distribute outstanding Tasks"
             pEnabled = True
         End If
         pChecked = False
@@ -337,7 +337,7 @@ Partial Public Class Connect
         Dim KeyTaskQSettings As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim DefaultTaskInboxMap As String = ""
         ' When the value is absent, the user is warned and an empty string is returned.
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "DefaultTaskInboxMap", Nothing) IsNot Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "DefaultTaskInboxMap", Nothing) IsNot Nothing Then
             DefaultTaskInboxMap = CType(Microsoft.Win32.Registry.GetValue(KeyTaskQSettings, "DefaultTaskInboxMap", ""), String)
         Else
             MsgBox("There is an issue locating the Default Task-Q Inbox Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")
@@ -348,7 +348,7 @@ Partial Public Class Connect
         Dim KeyTaskQSettings As String = "HKEY_CURRENT_USER\Software\Norritro\TaskQ\Settings"
         Dim DefaultTrackedTaskMap As String = ""
         ' When the value is absent, the user is warned and an empty string is returned.
-        If My.Computer.Registry.GetValue(KeyTaskQSettings.ToString, "DefaultTrackedTaskMap", Nothing) IsNot Nothing Then
+        If My.Computer.Registry.GetValue(KeyTaskQSettings, "DefaultTrackedTaskMap", Nothing) IsNot Nothing Then
             DefaultTrackedTaskMap = CType(Microsoft.Win32.Registry.GetValue(KeyTaskQSettings, "DefaultTrackedTaskMap", ""), String)
         Else
             MsgBox("There is an issue locating the Default Task-Q Tracking Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")
@@ -356,7 +356,6 @@ Partial Public Class Connect
         Return DefaultTrackedTaskMap
     End Function
     Public Shared Function F_MindManagerLibraryPath() As String
-        Dim strMindManagerLibraryPath As String = String.Empty
         Dim RegKey As RegistryKey
         ' With version "22", this reads "Software\Mindjet\MindManager\22\Settings" under the
         ' current user. Without that key (another version installed) the path is empty, as it is
@@ -390,10 +389,8 @@ Partial Public Class Connect
         End Try
     End Sub
     Public Shared Function F_MindManagerMapPartPath() As String
-        Dim strMindManagerMapPartPath As String = String.Empty
         ' The result always ends in a backslash, because callers append "Task-Q" directly. A
         ' library path "C:\Lib" gives "C:\Lib\Map Parts\".
-        strMindManagerMapPartPath = F_MindManagerLibraryPath() & "\Map Parts\"
-        Return strMindManagerMapPartPath
+        Return F_MindManagerLibraryPath() & "\Map Parts\"
     End Function
 End Class

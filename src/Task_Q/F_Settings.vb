@@ -142,9 +142,9 @@ Public Class F_Settings
         ' CStr(Nothing) is an empty string, so a missing value counts as unset. A user-chosen map
         ' takes precedence over the installed default. If neither is set, an empty string is
         ' returned.
-        If CStr(My.Computer.Registry.GetValue(myRegKey.ToString(), "UserDefinedDefaultTaskInboxMap", Nothing)) <> "" Then
+        If CStr(My.Computer.Registry.GetValue(myRegKey, "UserDefinedDefaultTaskInboxMap", Nothing)) <> "" Then
             defaultMap = Registry.GetValue(myRegKey, "UserDefinedDefaultTaskInboxMap", "").ToString
-        ElseIf CStr(My.Computer.Registry.GetValue(myRegKey.ToString(), "DefaultTaskInboxMap", Nothing)) <> "" Then
+        ElseIf CStr(My.Computer.Registry.GetValue(myRegKey, "DefaultTaskInboxMap", Nothing)) <> "" Then
             defaultMap = Registry.GetValue(myRegKey, "DefaultTaskInboxMap", "").ToString
         Else
             MsgBox("There is an issue locating the Default Task-Q Inbox Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")

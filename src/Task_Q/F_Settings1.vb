@@ -139,9 +139,9 @@ Public Class F_Settings1
         Dim strDefaultTaskInboxMap As String = ""
         ' The user's choice wins over the installed default. CStr(Nothing) is "", so a missing
         ' value counts as empty. If both are empty, the message is shown and "" is returned.
-        If CStr(My.Computer.Registry.GetValue(strRegistryPath.ToString, "UserDefinedDefaultTaskInboxMap", Nothing)) <> "" Then
+        If CStr(My.Computer.Registry.GetValue(strRegistryPath, "UserDefinedDefaultTaskInboxMap", Nothing)) <> "" Then
             strDefaultTaskInboxMap = Registry.GetValue(strRegistryPath, "UserDefinedDefaultTaskInboxMap", "").ToString
-        ElseIf CStr(My.Computer.Registry.GetValue(strRegistryPath.ToString, "DefaultTaskInboxMap", Nothing)) <> "" Then
+        ElseIf CStr(My.Computer.Registry.GetValue(strRegistryPath, "DefaultTaskInboxMap", Nothing)) <> "" Then
             strDefaultTaskInboxMap = Registry.GetValue(strRegistryPath, "DefaultTaskInboxMap", "").ToString
         Else
             MsgBox("There is an issue locating the Default Task-Q Inbox Map. Task-Q may not have installed correctly. Please try again and contact support if the problem is not resolved")

@@ -44,11 +44,11 @@ Public Class F_TaskImportProgress
     End Sub
 
     Private Sub bgw_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        ' 1 is DialogResult.OK and 2 Cancel; setting it closes the modal form so ShowDialog returns.
+        ' Setting DialogResult closes the modal form so ShowDialog returns.
         If e.Cancelled Then
-            DialogResult = 2
+            DialogResult = DialogResult.Cancel
         Else
-            DialogResult = 1
+            DialogResult = DialogResult.OK
         End If
     End Sub
     Private Sub F_TaskImportProgress_FormClosing( _
@@ -61,8 +61,8 @@ Public Class F_TaskImportProgress
 
             ' Cancel the asynchronous operation.
             BackgroundWorker1.CancelAsync()
-            ' 2 is DialogResult.Cancel. CancelAsync only sets CancellationPending.
-            DialogResult = 2
+            ' CancelAsync only sets CancellationPending.
+            DialogResult = DialogResult.Cancel
         End If
     End Sub
 
