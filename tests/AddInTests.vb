@@ -68,7 +68,7 @@ Public Class AddInTests
     End Function
 
     <Fact>
-    Public Sub A1_LoadBuildsTheRibbonAndCountsTheQueue()
+    Public Sub LoadBuildsTheRibbonAndCountsTheQueue()
         QueueThreeTasks()
         Assert.Same(host, Connect.O_TaskQMm)
         Dim group As RibbonGroup = host.Ribbon.Tabs.Single(Function(t) t.Name = "Task-Q").Groups.Single()
@@ -84,7 +84,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A1_LoadStartsTheCaptureProgramWhenSetTo()
+    Public Sub LoadStartsTheCaptureProgramWhenSetTo()
         Registry.SetValue(Settings, "StartTaskQCaptureWithMindManager", 1)
         Load()
         Dim started As Process = Nothing
@@ -98,7 +98,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A2_SplashShowsTheTrialAndRefusesATypedKey()
+    Public Sub SplashShowsTheTrialAndRefusesATypedKey()
         Dim splash As New F_Splash
         splash.Show()
         Assert.Equal("Trial version", splash.lblLicenseStatus.Text)
@@ -117,7 +117,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A3_ImportPutsEachTaskUnderItsMapsTargetTopic()
+    Public Sub ImportPutsEachTaskUnderItsMapsTargetTopic()
         Dim inbox As Document = host.AllDocuments.Open(InboxMap)
         Dim target As Topic = inbox.CentralTopic.SubTopics.AddSubTopic("Next")
         SelectIn(inbox, "Next")
@@ -143,7 +143,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A3_AMapThatFailsKeepsItsTasksQueued()
+    Public Sub AMapThatFailsToImportKeepsItsTasksQueued()
         QueueThreeTasks()
         File.WriteAllText(projects, "not a map")
         Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.Yes, "pending import"), Reply(DialogResult.OK))
@@ -152,7 +152,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A3_ClosingTheProgressDialogStopsBeforeTheNextMap()
+    Public Sub ClosingTheProgressDialogStopsBeforeTheNextMap()
         QueueThreeTasks()
         ' Enough tasks for the inbox that the dialog is closed while they are imported.
         Dim queue As New XmlDocument
@@ -182,7 +182,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A3_ImportWithoutAQueueFileReportsIt()
+    Public Sub ImportWithoutAQueueFileReportsIt()
         File.Delete(QueueFile)
         Answering(Sub() Command("Import Queued Tasks").Execute(), Reply(DialogResult.OK, "could not locate the Queue file"))
         Assert.False(File.Exists(QueueFile))
@@ -204,7 +204,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A4_MoveTopicMovesEachSubtreeOnceAndTracksIt()
+    Public Sub MoveTopicMovesEachSubtreeOnceAndTracksIt()
         MoveAlphaAndBeta()
         Assert.Equal({"Task-Q Inbox"}, MapTopics(InboxMap).Select(Function(t) t.GetAttribute("Text")))
         Dim moved As List(Of XmlElement) = MapTopics(projects)
@@ -217,7 +217,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A4_TheBrowsedMapIsTheTargetAndATopicThatCannotMoveStays()
+    Public Sub TheBrowsedMapIsTheMoveTargetAndATopicThatCannotMoveStays()
         Dim elsewhere As String = Path.Combine(Path.GetDirectoryName(InboxMap), "Elsewhere", "Projects.mmap")
         Directory.CreateDirectory(Path.GetDirectoryName(elsewhere))
         File.Copy(projects, elsewhere, True)
@@ -248,7 +248,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A5_SetTargetTopicIsForOneSelectedTopicAndMarksIt()
+    Public Sub SetTargetTopicIsForOneSelectedTopicAndMarksIt()
         Dim inbox As Document = host.AllDocuments.Open(InboxMap)
         inbox.CentralTopic.SubTopics.AddSubTopic("First")
         inbox.CentralTopic.SubTopics.AddSubTopic("Second")
@@ -267,7 +267,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A6_OpenInboxAndTrackedTasksOpenThoseMaps()
+    Public Sub OpenInboxAndTrackedTasksOpenThoseMaps()
         Command("Open Inbox Map").Execute()
         Assert.Equal(Path.GetFullPath(InboxMap), host.ActiveDocument.FullName)
         Command("Open Tracked Tasks").Execute()
@@ -275,7 +275,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A7_UpdateTrackedTasksShowsTheNewProgress()
+    Public Sub UpdateTrackedTasksShowsTheNewProgress()
         MoveAlphaAndBeta()
         Dim projectMap As Document = host.AllDocuments.Open(projects)
         M_MoveTopic.F_AllTopics(projectMap).First(Function(t) t.Text = "Alpha").Task.Complete = 75
@@ -286,7 +286,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A8_SettingsWrittenThereAreTheOnesConnectReads()
+    Public Sub SettingsWrittenThereAreTheOnesConnectReads()
         QueueThreeTasks()
         Answering(Sub() Command("Settings").Execute(),
                   Sub(f)
@@ -310,7 +310,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A8_SettingsOpenWithNoDefaultMapStored()
+    Public Sub SettingsOpenWithNoDefaultMapStored()
         Registry.CurrentUser.OpenSubKey("Software\Norritro\TaskQ\Settings", True).DeleteValue("DefaultTaskInboxMap")
         Try
             Answering(Sub() Command("Settings").Execute(), Reply(DialogResult.OK, "issue locating the Default Task-Q Inbox Map"),
@@ -338,7 +338,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A9_UserGuideIsHandedToTheShell()
+    Public Sub UserGuideIsHandedToTheShell()
         Assert.True(File.Exists(Connect.strDirectoryAddin & "Task-Q User Guide.mmap"))
         ' Mono cannot hand a document to a shell here: the hand-over itself is what fails.
         Assert.IsType(Of ComponentModel.Win32Exception)(Record.Exception(Sub() Command("User Guide").Execute()))

@@ -32,7 +32,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C1_StartPutsTheFilesInPlaceAndShowsTheCaptureWindow()
+    Public Sub StartPutsTheFilesInPlaceAndShowsTheCaptureWindow()
         If Directory.Exists(mapParts) Then Directory.Delete(mapParts, True)
         File.Delete(InboxMap)
         Registry.SetValue(Settings, "LastMapPartIndexValue", "")
@@ -49,7 +49,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C1_StartMinimizedLeavesTheCaptureWindowHidden()
+    Public Sub StartMinimizedLeavesTheCaptureWindowHidden()
         Registry.SetValue(Settings, "StartTaskQMinimized", 1)
         App.Show()
         Assert.False(Capture.Visible)
@@ -57,7 +57,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C2_AddedTasksAreQueuedAndCounted()
+    Public Sub AddedTasksAreQueuedAndCounted()
         App.Show()
         Capture.cboMapPart.SelectedItem = "Idea.mmmp"
         Capture.txtTaskDescription.Text = "First task"
@@ -75,7 +75,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C3_HideAndShowAgainMovesToTheNextMapPart()
+    Public Sub HideAndShowAgainMovesToTheNextMapPart()
         App.Show()
         Dim shown As Integer = Capture.cboMapPart.SelectedIndex
         Capture.ButtonAdv1.PerformClick()
@@ -88,7 +88,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C3_ShowingAgainAfterTheLastMapPartWrapsToTheFirst()
+    Public Sub ShowingAgainAfterTheLastMapPartWrapsToTheFirst()
         App.Show()
         Capture.cboMapPart.SelectedIndex = Capture.cboMapPart.Items.Count - 1
         M_Main.Display_Capture()
@@ -106,7 +106,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C4_AdvancedOptionsQueueTheTaskWithItsFields()
+    Public Sub AdvancedOptionsQueueTheTaskWithItsFields()
         Clipboard.Clear()
         Dim start As New Date(2026, 3, 4)
         Advanced(Sub(f)
@@ -134,7 +134,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C4_FieldsLeftUntouchedAreQueuedAsNull()
+    Public Sub FieldsLeftUntouchedAreQueuedAsNull()
         Clipboard.Clear()
         Advanced(Sub(f)
                  End Sub)
@@ -145,7 +145,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C4_ClipboardTextGoesToTheHyperlinkOrTheNotes()
+    Public Sub ClipboardTextGoesToTheHyperlinkOrTheNotes()
         Clipboard.SetText("https://example.org/page")
         Advanced(Sub(f)
                      Assert.False(f.cbxSendNotes.Enabled)
@@ -162,7 +162,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C5_TargetMapsAreAddedOnceRemovedAndChosen()
+    Public Sub TargetMapsAreAddedOnceRemovedAndChosen()
         Dim other As String = Path.Combine(Path.GetDirectoryName(InboxMap), "Projects.mmap")
         File.Copy(InboxMap, other, True)
         App.Show()
@@ -191,7 +191,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C6_ClipboardIsPreviewedAndCleared()
+    Public Sub ClipboardIsPreviewedAndCleared()
         Clipboard.SetText("Notes to keep")
         App.Show()
         Capture.txtTaskDescription.Text = "Clipboard"
@@ -210,7 +210,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C7_SettingsAreStoredAndTheHotKeysRegisteredAgain()
+    Public Sub SettingsAreStoredAndTheHotKeysRegisteredAgain()
         File.Copy(Path.Combine(Data, "..", "..", "tests", "data", "ThreeTasks.xml"), QueueFile, True)
         App.Show()
         Answering(Sub() App.tsSettings.PerformClick(),
@@ -235,7 +235,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C7_SettingsAndAdvancedOptionsOpenWithNoDefaultMapStored()
+    Public Sub SettingsAndAdvancedOptionsOpenWithNoDefaultMapStored()
         App.Show()
         Capture.txtTaskDescription.Text = "No default"
         Registry.CurrentUser.OpenSubKey("Software\Norritro\TaskQ\Settings", True).DeleteValue("DefaultTaskInboxMap")
@@ -253,7 +253,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C8_HotKeysOpenHideAndExit()
+    Public Sub HotKeysOpenHideAndExit()
         Registry.SetValue(Settings, "StartTaskQMinimized", 1)
         App.Show()
         SendHotKey(100)
@@ -267,7 +267,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C9_AboutShowsTheLicenceStatusAndExitCloses()
+    Public Sub AboutShowsTheLicenceStatusAndExitCloses()
         App.Show()
         Answering(Sub() App.tsAbout.PerformClick(),
                   Sub(f)
@@ -282,7 +282,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C10_NoUpdateIsOfferedWhenTheSiteCannotBeReached()
+    Public Sub NoUpdateIsOfferedWhenTheSiteCannotBeReached()
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Assert.False(M_CheckForUpdates.CheckUpdates())
         Assert.True(watch.Elapsed.TotalSeconds < 10)
